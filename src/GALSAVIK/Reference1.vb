@@ -423,4 +423,51 @@ Namespace GALSAVIK
         End Property
     End Class
     
+    ''' <summary>
+    ''' Record returned by the prefill service: a flag, the status messages and a status text.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.6.1055.0"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://prifill.org/wsdl")>  _
+    Public Class prefillResponseDTO
+        
+        Private flagField As Short
+        
+        Private messageDtailsField() As messageTabItemDetailsDTO
+        
+        Private statusField As String
+        
+        <System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public Property flag() As Short
+            Get
+                Return Me.flagField
+            End Get
+            Set
+                Me.flagField = value
+            End Set
+        End Property
+        
+        <System.Xml.Serialization.XmlElementAttribute("messageDtails", Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true)>  _
+        Public Property messageDtails() As messageTabItemDetailsDTO()
+            Get
+                Return Me.messageDtailsField
+            End Get
+            Set
+                Me.messageDtailsField = value
+            End Set
+        End Property
+        
+        <System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public Property status() As String
+            Get
+                Return Me.statusField
+            End Get
+            Set
+                Me.statusField = value
+            End Set
+        End Property
+    End Class
+    
 End Namespace
