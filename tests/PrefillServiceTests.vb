@@ -32,6 +32,18 @@ Public Class PrefillServiceTests
         Return messages.Select(Function(m) m.id & "=" & m.messageText).ToArray()
     End Function
 
+    ' Runs start with a callback for the completed event, and waits for that event's args.
+    Private Shared Function Completed(Of T)(start As Action(Of Action(Of T))) As T
+        Dim done As New ManualResetEventSlim()
+        Dim args As T = Nothing
+        start(Sub(e)
+                  args = e
+                  done.Set()
+              End Sub)
+        Assert.True(done.Wait(10000))
+        Return args
+    End Function
+
     <Fact>
     Public Sub GetNCAPrefillDetails_SendsTheFieldsSetAndReadsTheAnswer()
         Dim result As ncaPrefillResponseDTO = NcaService().getNCAPrefillDetails(New ncaPrefillRequestDTO With {.cin = "U123", .formID = "MGT-7"})
@@ -43,15 +55,11 @@ Public Class PrefillServiceTests
     <Fact>
     Public Sub GetNCAPrefillDetailsAsync_RaisesCompletedWithResultAndUserState()
         Dim service As NCAPrefillService = NcaService()
-        Dim done As New ManualResetEventSlim()
-        Dim args As getNCAPrefillDetailsCompletedEventArgs = Nothing
-        AddHandler service.getNCAPrefillDetailsCompleted, Sub(sender, e)
-                                                              args = e
-                                                              done.Set()
-                                                          End Sub
         Dim state As New Object()
-        service.getNCAPrefillDetailsAsync(New ncaPrefillRequestDTO With {.srn = "S1"}, state)
-        Assert.True(done.Wait(10000))
+        Dim args As getNCAPrefillDetailsCompletedEventArgs = Completed(Of getNCAPrefillDetailsCompletedEventArgs)(Sub(finish)
+            AddHandler service.getNCAPrefillDetailsCompleted, Sub(sender, e) finish(e)
+            service.getNCAPrefillDetailsAsync(New ncaPrefillRequestDTO With {.srn = "S1"}, state)
+        End Sub)
         Assert.Same(state, args.UserState)
         Assert.Equal({"srn=S1"}, Ids(args.Result.messageDtails))
     End Sub
@@ -71,14 +79,10 @@ Public Class PrefillServiceTests
     <Fact>
     Public Sub GetNCAStampDutyPrefillDetailsAsync_RaisesCompletedWithResult()
         Dim service As NCAPrefillService = NcaService()
-        Dim done As New ManualResetEventSlim()
-        Dim args As getNCAStampDutyPrefillDetailsCompletedEventArgs = Nothing
-        AddHandler service.getNCAStampDutyPrefillDetailsCompleted, Sub(sender, e)
-                                                                       args = e
-                                                                       done.Set()
-                                                                   End Sub
-        service.getNCAStampDutyPrefillDetailsAsync(New ncaStampDutyPrefillRequestDTO With {.cin = "U9"})
-        Assert.True(done.Wait(10000))
+        Dim args As getNCAStampDutyPrefillDetailsCompletedEventArgs = Completed(Of getNCAStampDutyPrefillDetailsCompletedEventArgs)(Sub(finish)
+            AddHandler service.getNCAStampDutyPrefillDetailsCompleted, Sub(sender, e) finish(e)
+            service.getNCAStampDutyPrefillDetailsAsync(New ncaStampDutyPrefillRequestDTO With {.cin = "U9"})
+        End Sub)
         Assert.Equal({"cin=U9"}, Ids(args.Result.messageDtails))
         Assert.False(args.Result.stampDutyAmtSpecified)
     End Sub
@@ -89,16 +93,12 @@ Public Class PrefillServiceTests
         silent.Start()
         Try
             Dim service As NCAPrefillService = NcaService(CType(silent.LocalEndpoint, IPEndPoint).Port)
-            Dim done As New ManualResetEventSlim()
-            Dim args As getNCAPrefillDetailsCompletedEventArgs = Nothing
-            AddHandler service.getNCAPrefillDetailsCompleted, Sub(sender, e)
-                                                                  args = e
-                                                                  done.Set()
-                                                              End Sub
             Dim state As New Object()
-            service.getNCAPrefillDetailsAsync(New ncaPrefillRequestDTO With {.cin = "U1"}, state)
-            service.CancelAsync(state)
-            Assert.True(done.Wait(10000))
+            Dim args As getNCAPrefillDetailsCompletedEventArgs = Completed(Of getNCAPrefillDetailsCompletedEventArgs)(Sub(finish)
+                AddHandler service.getNCAPrefillDetailsCompleted, Sub(sender, e) finish(e)
+                service.getNCAPrefillDetailsAsync(New ncaPrefillRequestDTO With {.cin = "U1"}, state)
+                service.CancelAsync(state)
+            End Sub)
             Assert.True(args.Cancelled)
             Assert.Throws(Of InvalidOperationException)(Function() args.Result)
         Finally
@@ -110,14 +110,10 @@ Public Class PrefillServiceTests
     Public Sub CallsToAPortWhereNothingListens_Fail()
         Dim service As NCAPrefillService = NcaService(FreePort())
         Assert.Throws(Of WebException)(Function() service.getNCAPrefillDetails(New ncaPrefillRequestDTO With {.cin = "U1"}))
-        Dim done As New ManualResetEventSlim()
-        Dim args As getNCAPrefillDetailsCompletedEventArgs = Nothing
-        AddHandler service.getNCAPrefillDetailsCompleted, Sub(sender, e)
-                                                              args = e
-                                                              done.Set()
-                                                          End Sub
-        service.getNCAPrefillDetailsAsync(New ncaPrefillRequestDTO With {.cin = "U1"})
-        Assert.True(done.Wait(10000))
+        Dim args As getNCAPrefillDetailsCompletedEventArgs = Completed(Of getNCAPrefillDetailsCompletedEventArgs)(Sub(finish)
+            AddHandler service.getNCAPrefillDetailsCompleted, Sub(sender, e) finish(e)
+            service.getNCAPrefillDetailsAsync(New ncaPrefillRequestDTO With {.cin = "U1"})
+        End Sub)
         Assert.NotNull(args.Error)
         Assert.Throws(Of TargetInvocationException)(Function() args.Result)
     End Sub
@@ -139,15 +135,11 @@ Public Class PrefillServiceTests
     <Fact>
     Public Sub GetPrifillDetailsAsync_RaisesCompletedWithResultAndUserState()
         Dim service As New PrefillServiceService() With {.Url = "http://localhost:" & StandInPort & "/PrefillService"}
-        Dim done As New ManualResetEventSlim()
-        Dim args As getPrifillDetailsCompletedEventArgs = Nothing
-        AddHandler service.getPrifillDetailsCompleted, Sub(sender, e)
-                                                           args = e
-                                                           done.Set()
-                                                       End Sub
         Dim state As New Object()
-        service.getPrifillDetailsAsync(New prefillProcessorDTO With {.formID = "F1", .sid = "7"}, state)
-        Assert.True(done.Wait(10000))
+        Dim args As getPrifillDetailsCompletedEventArgs = Completed(Of getPrifillDetailsCompletedEventArgs)(Sub(finish)
+            AddHandler service.getPrifillDetailsCompleted, Sub(sender, e) finish(e)
+            service.getPrifillDetailsAsync(New prefillProcessorDTO With {.formID = "F1", .sid = "7"}, state)
+        End Sub)
         Assert.Same(state, args.UserState)
         Assert.Equal({"formID=F1", "sid=7"}, args.Result.messageDtails.Select(Function(m) m.id & "=" & m.messageText).ToArray())
         Assert.Equal("OK", args.Result.status)
